@@ -27,6 +27,7 @@ Friend Class ListDataBase
         End If
     End Sub
     Private Sub Command1_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Command1.Click
+        getResources()
         listIn.Show()
         Me.Close()
     End Sub

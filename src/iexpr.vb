@@ -162,6 +162,7 @@ Partial Public Class iexpr
         GetClassNameW(hWnd, className, className.Capacity)
         win.szClassName = className.ToString
         If Not win.szClassName.IndexOf("Chrome_WidgetWin_2") < 0 Then
+            gWindowsNew.Add(win)
         End If
         Return True
     End Function
@@ -174,32 +175,32 @@ Partial Public Class iexpr
         End If
 
     End Function
-    Private Sub Combo1_TextChanged(eventSender As Object, eventArgs As EventArgs)
+    Private Sub Combo1_TextChanged(eventSender As Object, eventArgs As EventArgs) Handles ToolStripComboBox1.TextChanged
         ' Any error is skipped and the next statement runs.
         On Error Resume Next
-        If jktype = 0 And Combo1.Text = "about:blank" Then
+        If jktype = 0 And ToolStripComboBox1.Text = "about:blank" Then
             StatusBar1.Items(0).Text = "about:blank"
             Me.Text = "about:blank"
         End If
         If ztflag <> "" Then Timer3.Enabled = True
         ' This is an exact, case-sensitive match, so a trailing slash or a query string will not
         ' trigger the redirect.
-        If Combo1.Text = "https://fsso.cnki.net/secure/default.aspx" Then
+        If ToolStripComboBox1.Text = "https://fsso.cnki.net/secure/default.aspx" Then
             webView.Source = New Uri("https://www.cnki.net/")
             MessageBox.Show("此接口特殊,若下载箭头为黄色,未必不能下载,可尝试。")
         End If
     End Sub
 
-    Private Sub Combo1_KeyPress(eventSender As Object, eventArgs As KeyPressEventArgs)
+    Private Sub Combo1_KeyPress(eventSender As Object, eventArgs As KeyPressEventArgs) Handles ToolStripComboBox1.KeyPress
         Dim KeyAscii As Short = Asc(eventArgs.KeyChar)
         ' 13 is Enter. Setting KeyAscii to 0 marks the key handled, so the box does not beep or
         ' insert it.
         If KeyAscii = 13 Then
             KeyAscii = 0
-            If Combo1.Text <> "about:blank" Then
-                If Combo1.Text.Length > 5 And Combo1.Text.Trim.ToLower.IndexOf("http") < 0 Then Combo1.Text = "http://" & Combo1.Text
+            If ToolStripComboBox1.Text <> "about:blank" Then
+                If ToolStripComboBox1.Text.Length > 5 And ToolStripComboBox1.Text.Trim.ToLower.IndexOf("http") < 0 Then ToolStripComboBox1.Text = "http://" & ToolStripComboBox1.Text
                 Try
-                    webView.CoreWebView2.Navigate(Combo1.Text)
+                    webView.CoreWebView2.Navigate(ToolStripComboBox1.Text)
                 Catch ex As Exception
                     Dialog.Text = "提示"
                     Dialog.Label1.Text = "请输入正确的网址！"
@@ -215,7 +216,7 @@ Partial Public Class iexpr
     ''' Each child window of the WebView control gets a click pair and ten Tab keys. With no child
     ''' windows, only the first click pair is sent.
     ''' </summary>
-    Private Sub doTab()
+    Private Sub doTab() Handles Button1.Click
         Me.Focus()
         webView.TabIndex = 1
         mouse_event(MouseEventFlag.LeftDown, 566, 366, 0UI, UIntPtr.Zero)
@@ -256,6 +257,101 @@ Partial Public Class iexpr
 
     End Sub
 
+
+    Private Sub ProxyLoad(ByVal p As String)
+        webView.CreationProperties = New Core.CoreWebView2CreationProperties With {.AdditionalBrowserArguments = "--proxy-server=" & p}
+    End Sub
+
+    Private Sub ThreadExceptionHandler(ByVal sender As Object, ByVal e As ThreadExceptionEventArgs)
+        logErr(e.Exception.ToString)
+    End Sub
+
+    Private Sub UnhandledExceptionHandler(ByVal sender As Object, ByVal e As UnhandledExceptionEventArgs)
+        logErr(e.ExceptionObject.ToString)
+    End Sub
+
+    Private Sub Toolbar1_ButtonClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles back.Click, Bnext.Click, refer.Click, Bstop.Click, seek68.Click, search.Click
+        Dim Button As System.Windows.Forms.ToolStripItem = eventSender
+        On Error GoTo error_Button
+        Select Case Button.Name
+            Case "back"
+                webView.CoreWebView2.GoBack()
+            Case "Bnext"
+                webView.CoreWebView2.GoForward()
+            Case "Bstop"
+                Me.Text = "已暂停打开"
+                webView.CoreWebView2.Stop()
+            Case "refer"
+                webView.CoreWebView2.Reload()
+            Case "seek68"
+                webView.CoreWebView2.Navigate(zzurl)
+            Case "search"
+                Combo1_KeyPress(ToolStripComboBox1, New KeyPressEventArgs(ChrW(13)))
+        End Select
+error_Button:
+    End Sub
+
+    Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
+        If proxyLink <> "" Then
+            Call New iexpr(True, webView.Source.ToString, proxyLink).Show()
+        Else
+            Call New iexpr(True, webView.Source.ToString).Show()
+        End If
+    End Sub
+
+    Private Sub Button3_Click(sender As Object, e As EventArgs) Handles Button3.Click
+        Clipboard.SetText(ToolStripComboBox1.Text)
+    End Sub
+
+    Private Sub Button4_Click(sender As Object, e As EventArgs) Handles Button4.Click
+        webView.ZoomFactor += 0.1
+    End Sub
+
+    Private Sub Button5_Click(sender As Object, e As EventArgs) Handles Button5.Click
+        webView.ZoomFactor -= 0.1
+    End Sub
+
+    Private Sub TextBox1_Click(sender As Object, e As EventArgs) Handles TextBox1.Click
+        TextBox1.SelectAll()
+    End Sub
+
+    Private Sub iexpr_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        Me.Text = DataFromTitle
+        LinkLabel1.Text = DataFromTitle
+        ToolStripComboBox1.Text = webView.Source?.ToString
+        TextBox1.Text = proxyLink
+        StatusBar1.Items(0).Text = "正在打开…"
+    End Sub
+
+    ''' <summary>
+    ''' The page fills from webtop down to the status bar, with 60-twip margins.
+    ''' </summary>
+    Private Sub iexpr_Resize(sender As Object, e As EventArgs) Handles MyBase.Resize
+        If Me.WindowState = FormWindowState.Minimized Then Exit Sub
+        webView.Left = CInt(VB6.TwipsToPixelsX(60))
+        webView.Top = CInt(VB6.TwipsToPixelsY(webtop))
+        webView.Width = CInt(VB6.TwipsToPixelsX(VB6.PixelsToTwipsX(ClientRectangle.Width) - 120))
+        webView.Height = CInt(VB6.TwipsToPixelsY(VB6.PixelsToTwipsY(StatusBar1.Top) - webtop - 60))
+    End Sub
+
+    Private Sub webView_CoreWebView2InitializationCompleted(sender As Object, e As Core.CoreWebView2InitializationCompletedEventArgs) Handles webView.CoreWebView2InitializationCompleted
+        webViewInti = True
+        webView.CoreWebView2.Settings.AreDefaultContextMenusEnabled = M_Dom_oncontextmenu()
+    End Sub
+
+    Private Sub webView_NavigationCompleted(sender As Object, e As Core.CoreWebView2NavigationCompletedEventArgs) Handles webView.NavigationCompleted
+        webViewBusy = False
+        webViewTitle = webView.CoreWebView2.DocumentTitle
+        webViewUrl = webView.CoreWebView2.Source
+        Me.Text = webViewTitle
+        ToolStripComboBox1.Text = webViewUrl
+        If e.IsSuccess Then
+            StatusBar1.Items(0).Text = "完成"
+        Else
+            StatusBar1.Items(0).Text = "无法打开"
+            openerror = True
+        End If
+    End Sub
 
 End Class
 #Enable Warning BC42105 ' 函数并非所有的路径都返回值
