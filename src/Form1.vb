@@ -11,7 +11,7 @@ Friend Class Form1
             Dialog.Text = "提示"
             Dialog.Label1.Text = "网络可能暂时不通畅！"
             Dialog.ShowDialog()
-            Me.Close()
+            BeginInvoke(New MethodInvoker(AddressOf Close))
             Exit Sub
         End If
         sjj = Web.HttpUtility.UrlDecode(sjj)
@@ -37,6 +37,7 @@ Friend Class Form1
             End If
             browser.Show()
         End If
-        Me.Close()
+        ' Closed once Load has returned: a Close inside Load leaves the window open under Mono.
+        BeginInvoke(New MethodInvoker(AddressOf Close))
     End Sub
 End Class

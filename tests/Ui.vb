@@ -63,14 +63,14 @@ Friend Module Ui
         Loop
     End Sub
 
-    ''' <summary>Starts the action on the UI thread, waits for the Dialog it shows, closes it and returns its text.</summary>
+    ''' <summary>Starts the action on the UI thread, waits for the modal window it shows, closes it and returns the Dialog's text or the window's title.</summary>
     Function DialogOf(ByVal a As Action) As String
         anchor.BeginInvoke(a)
-        WaitUntil(Function() Application.OpenForms.OfType(Of Dialog).Any(Function(d) d.Visible))
+        WaitUntil(Function() Application.OpenForms.Cast(Of Form).Any(Function(f) f.Modal AndAlso f.Visible))
         Return Run(Function()
-                       Dim d = Application.OpenForms.OfType(Of Dialog).First()
-                       d.Close()
-                       Return d.Label1.Text
+                       Dim f = Application.OpenForms.Cast(Of Form).First(Function(x) x.Modal AndAlso x.Visible)
+                       f.Close()
+                       Return If(TypeOf f Is Dialog, CType(f, Dialog).Label1.Text, f.Text)
                    End Function)
     End Function
 
