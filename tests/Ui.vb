@@ -58,20 +58,30 @@ Friend Module Ui
     Sub WaitUntil(ByVal condition As Func(Of Boolean))
         Dim limit = DateTime.Now.AddSeconds(15)
         Do Until Run(condition)
-            If DateTime.Now > limit Then Throw New TimeoutException("condition not met")
+            If DateTime.Now > limit Then Throw New TimeoutException("condition not met; open: " & Run(Function() String.Join(", ", Application.OpenForms.Cast(Of Form).Select(Function(f) f.Name & If(f.Visible, "+", "-") & If(f.Modal, "m", "")))))
             Thread.Sleep(50)
         Loop
     End Sub
 
     ''' <summary>Starts the action on the UI thread, waits for the modal window it shows, closes it and returns the Dialog's text or the window's title.</summary>
     Function DialogOf(ByVal a As Action) As String
-        anchor.BeginInvoke(a)
+        Dim done As New ManualResetEvent(False)
+        anchor.BeginInvoke(Sub()
+                               Try
+                                   a()
+                               Finally
+                                   done.Set()
+                               End Try
+                           End Sub)
         WaitUntil(Function() Application.OpenForms.Cast(Of Form).Any(Function(f) f.Modal AndAlso f.Visible))
-        Return Run(Function()
-                       Dim f = Application.OpenForms.Cast(Of Form).First(Function(x) x.Modal AndAlso x.Visible)
-                       f.Close()
-                       Return If(TypeOf f Is Dialog, CType(f, Dialog).Label1.Text, f.Text)
-                   End Function)
+        Dim text = Run(Function()
+                           Dim f = Application.OpenForms.Cast(Of Form).First(Function(x) x.Modal AndAlso x.Visible)
+                           f.Close()
+                           Return If(TypeOf f Is Dialog, CType(f, Dialog).Label1.Text, f.Text)
+                       End Function)
+        ' The job goes on after its window closes; the next step waits until it has ended.
+        If Not done.WaitOne(15000) Then Throw New TimeoutException("the job did not end after its dialog")
+        Return text
     End Function
 
     ''' <summary>Raises a control's event the way a user's action does, through its protected On… method.</summary>
