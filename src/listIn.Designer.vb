@@ -29,7 +29,6 @@ Partial Class listIn
         '
         Me.List1.Dock = System.Windows.Forms.DockStyle.Fill
         Me.List1.Font = New System.Drawing.Font("宋体", 10.5!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
-        Me.List1.ItemHeight = 14
         Me.List1.Name = "List1"
         Me.List1.TabIndex = 0
         '
