@@ -1,5 +1,3 @@
-Imports System.Runtime.InteropServices
-
 ''' <summary>
 ''' The program's shared values and helpers: the account and server settings, what the server
 ''' answered, the entry being opened, and the Windows calls that iexpr makes.
