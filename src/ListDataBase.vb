@@ -179,11 +179,11 @@ Friend Class ListDataBase
             ' t1 keeps the text before the first "%", t2 the text after the last "%XX", which the
             ' loop consumes up to e + 2.
             t2 = Strings.Right(urlcode, d - 2 - e)
-            For i = c To e Step 1
+            For i = c To e + 2 Step 1
                 temp = Mid(urlcode, i, 1)
                 If temp = "%" Then
                     Tmp = URLDecode_Hex(Mid(urlcode, i + 1, 2))
-                    If Tmp > 31 And Tmp < 128 Then
+                    If Tmp > -1 And Tmp < 128 Then
                         i = i + 2
                         a = a & ChrW(Tmp)
                     ElseIf Tmp > 127 Then
@@ -276,6 +276,8 @@ Friend Class ListDataBase
                         Else
                             iinut = 0
                         End If
+                    Else
+                        a = a & temp
                     End If
                 Else
                     a = a & temp
@@ -510,7 +512,7 @@ Friend Class ListDataBase
         Dim filename As String
         Dim bizhu1 As String
         On Error GoTo M
-        filename = "c:\beizhu.txt"
+        filename = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments), "beizhu.txt")
         bizhu1 = "请在此文件中记录您平时常用的资源，及其您找到的最佳入口"
         ' Opening for input only tests that the file exists; a missing file jumps to M, which
         ' creates it with the hint line, so an existing file is never overwritten.

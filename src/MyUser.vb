@@ -26,9 +26,9 @@ Public Class MyUser
     Sub LoadInfo()
         Dim qurl As String
         If Not beiyong Then
-            qurl = zzurl & "/api5.aspx?User=true&uId=" & theid & "&uPwd=" & passWord & "&uPage=" & uPage
+            qurl = zzurl & "/api5.aspx?User=true&uId=" & HttpUtility.UrlEncode(theid) & "&uPwd=" & HttpUtility.UrlEncode(passWord) & "&uPage=" & uPage
         Else
-            qurl = "http://www.mirror-host.example/api5.aspx?User=true&uId=" & theid & "&uPwd=" & passWord & "&uPage=" & uPage
+            qurl = "http://www.mirror-host.example/api5.aspx?User=true&uId=" & HttpUtility.UrlEncode(theid) & "&uPwd=" & HttpUtility.UrlEncode(passWord) & "&uPage=" & uPage
         End If
 
 

@@ -42,9 +42,9 @@ Public Class ShowShare
     Sub LoadInfo()
         Dim HttpURL As String
         If beiyong = False Then
-            HttpURL = zzurl + "/api5.aspx?List=true&uId=" + theid + "&uPwd=" + passWord + "&uPage=" & uPage
+            HttpURL = zzurl + "/api5.aspx?List=true&uId=" + HttpUtility.UrlEncode(theid) + "&uPwd=" + HttpUtility.UrlEncode(passWord) + "&uPage=" & uPage
         Else
-            HttpURL = "http://backup-server.example/api5.aspx?List=true&uId=" + theid + "&uPwd=" + passWord + "&uPage=" & uPage
+            HttpURL = "http://backup-server.example/api5.aspx?List=true&uId=" + HttpUtility.UrlEncode(theid) + "&uPwd=" + HttpUtility.UrlEncode(passWord) + "&uPage=" & uPage
         End If
 
 

@@ -168,7 +168,7 @@ Partial Public Class iexpr
     End Function
 
     Private Function M_Dom_oncontextmenu() As Boolean
-
+        M_Dom_oncontextmenu = True
         ' InStr is 1-based and returns 0 when the text is not found.
         If InStr(nowEName, "baomi") > 0 Then
             M_Dom_oncontextmenu = False

@@ -113,7 +113,7 @@ Public Class ResourceListTests
     <Fact>
     Public Sub Notes_MadeWithTheHintWhenMissing_KeptWhenPresent()
         Dim list = OpenList()
-        Dim file = IO.Path.GetFullPath("c:\beizhu.txt")
+        Dim file = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments), "beizhu.txt")
         Environment.SetEnvironmentVariable("PATH", IO.Path.GetFullPath(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "..", "stubs")) & IO.Path.PathSeparator & Environment.GetEnvironmentVariable("PATH"))
         IO.File.Delete(file)
         Ui.Run(Sub() list.Button1.PerformClick())
@@ -177,6 +177,7 @@ Public Class ResourceListTests
         Assert.Equal("a b€!", list.URLDecode("a+b%E2%82%AC%21"))
         Assert.Equal("é€", list.URLDecode("%C3%A9%E2%82%AC"))
         Assert.Equal("plain", list.URLDecode("plain"))
+        Assert.Equal("a" & vbLf & "b 50%zz", list.URLDecode("a%0Ab+50%zz"))
         Assert.Equal(65, list.URLDecode_Hex("41"))
         Assert.Equal(-1, list.URLDecode_Hex("4"))
         Assert.Equal(-1, list.URLDecode_Hex("zz"))
