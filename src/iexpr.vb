@@ -7,9 +7,6 @@ Imports Microsoft.Win32
 Imports VB6 = Microsoft.VisualBasic.Compatibility.VB6
 
 #Disable Warning BC42105 ' 函数并非所有的路径都返回值
-#Disable Warning BC42105 ' 函数并非所有的路径都返回值
-#Disable Warning BC42105 ' 函数并非所有的路径都返回值
-#Disable Warning BC42105 ' 函数并非所有的路径都返回值
 Partial Public Class iexpr
     Inherits Form
 
@@ -354,7 +351,4 @@ error_Button:
     End Sub
 
 End Class
-#Enable Warning BC42105 ' 函数并非所有的路径都返回值
-#Enable Warning BC42105 ' 函数并非所有的路径都返回值
-#Enable Warning BC42105 ' 函数并非所有的路径都返回值
 #Enable Warning BC42105 ' 函数并非所有的路径都返回值
