@@ -5,7 +5,7 @@
 Friend Class Form1
     Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim mds As New md
-        Dim sjj As String = md.GetHttpInfo(NewUrl & "?aTypes=LoadDataBase&action=getproxy&id=" & DataBaseId & "&myid=" & theid & "&c=" & cpuid & "&mc=" & mds.mdCode("getproxy" & theid & DataBaseId & cpuid) & "&" & Timer() & severdate)
+        Dim sjj As String = md.GetHttpInfo(NewUrl & "?aTypes=LoadDataBase&action=getproxy&id=" & DataBaseId & "&myid=" & theid & "&c=" & cpuid & "&mc=" & mds.mdCode("getproxy" & theid & DataBaseId & cpuid) & "&" & Timer() & serverdate)
         sjj = guolvad(sjj)
         If sjj = "HttpFalse" Then
             Dialog.Text = "提示"

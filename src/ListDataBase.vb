@@ -58,9 +58,9 @@ Friend Class ListDataBase
         ' query field needs the same change in mycode.
         url = NewUrl & "?aTypes=LoadDataBase&action=getinfo&myid=" & theid & "&mytype=" & mytype & "&c=" & cpuid & "&mc="
         Dim mycode As Object = "getinfo" & theid & mytype & cpuid
-        ' Timer (seconds since midnight) and severdate are appended, so successive request URLs
+        ' Timer (seconds since midnight) and serverdate are appended, so successive request URLs
         ' differ.
-        geturl = url & mds.mdCode(mycode) & "&" & Timer & severdate
+        geturl = url & mds.mdCode(mycode) & "&" & Timer & serverdate
         sjj = md.GetHttpInfo(geturl)
         ' guolvad runs before the "HttpFalse" test and UrlDecode only after it, so the later tests
         ' see the decoded text.
@@ -372,7 +372,7 @@ Friend Class ListDataBase
         Dim nn() As String
         baseurl = URL() & "?action=getinfo&myid=" & theid & "&mytype=" & mytype & "&c=" & cpuid & "&mc="
         Dim mycode As Object = "getinfo" & theid & mytype & cpuid
-        geturl = baseurl & mds.mdCode(mycode) & "&" & Timer & severdate
+        geturl = baseurl & mds.mdCode(mycode) & "&" & Timer & serverdate
         sjj = md.GetHttpInfo(geturl)
         sjj = guolvad(sjj)
         If sjj = "HttpFalse" Then
@@ -433,7 +433,7 @@ Friend Class ListDataBase
         ' the "none" message.
         baseurl = URL() & "?action=getinfo&myid=" & theid & "&mytype=" & mytype0 & "&c=" & cpuid & "&mc="
         Dim mycode As Object = "getinfo" & theid & mytype0 & cpuid
-        geturl = baseurl & mds.mdCode(mycode) & "&" & Timer & severdate
+        geturl = baseurl & mds.mdCode(mycode) & "&" & Timer & serverdate
         sjj = md.GetHttpInfo(geturl)
         sjj = guolvad(sjj)
         If sjj = "HttpFalse" Then

@@ -20,7 +20,7 @@ Friend Class default_Renamed
         End If
         Dim fen() As String = Split(sjj & "{#}{#}", "{#}")
         mytype = Val(fen(0))
-        severdate = fen(2)
+        serverdate = fen(2)
         Label1.Text = "会员帐号：" & theid
         Label2.Text = "会员类型：" & mytype
         Label3.Text = "帐户余额：" & fen(1) & " 元"

@@ -55,7 +55,7 @@ Partial Public Class iexpr
     Dim ggflag As Integer = 0
     Dim webViewBusy As Boolean = True
     Dim bodyHtml As String = ""
-    Dim webViewInti As Boolean = False
+    Dim webViewInit As Boolean = False
     Dim webViewTitle As String = ""
     Dim webViewUrl As String = ""
     Dim boolIfNewWindows As Boolean = False
@@ -150,7 +150,7 @@ Partial Public Class iexpr
     ''' </summary>
     Private Function InternalEnumWindowsNew(ByVal hWnd As IntPtr, ByVal lParam As IntPtr) As Boolean
         Dim win As WindowInfo
-        Dim className As New System.Text.StringBuilder(WM_KEYDOWN)
+        Dim className As New System.Text.StringBuilder(256)
         win.hWnd = hWnd
         GetWindowTextW(hWnd, className, className.Capacity)
         ' The buffer is reused for the class name, so the window text must be copied to a string
@@ -224,7 +224,7 @@ Partial Public Class iexpr
         tmp.szClassName = "google" : tmp.szWindowName = "edge"
         tmp.hWnd = webView.Handle
         Dim tmpdd As New List(Of WindowInfo)
-        tmpdd = GetAllChirdWin(webView.Handle)
+        tmpdd = GetAllChildWin(webView.Handle)
         win = tmpdd
 
 
@@ -332,7 +332,7 @@ error_Button:
     End Sub
 
     Private Sub webView_CoreWebView2InitializationCompleted(sender As Object, e As Core.CoreWebView2InitializationCompletedEventArgs) Handles webView.CoreWebView2InitializationCompleted
-        webViewInti = True
+        webViewInit = True
         webView.CoreWebView2.Settings.AreDefaultContextMenusEnabled = M_Dom_oncontextmenu()
     End Sub
 

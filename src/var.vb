@@ -6,10 +6,10 @@ Module var
     Public zzurl As String = Configuration.ConfigurationManager.AppSettings("zzurl")
     Public theid As String = Configuration.ConfigurationManager.AppSettings("theid")
     Public passWord As String = Configuration.ConfigurationManager.AppSettings("passWord")
-    ' mytype and severdate come from the server's getmain answer, never from a setting.
+    ' mytype and serverdate come from the server's getmain answer, never from a setting.
     Public mytype As Integer
     Public mytype0 As Integer
-    Public severdate As String = ""
+    Public serverdate As String = ""
     ' True once URLNew finds the main site silent; the backup host then serves the API.
     Public beiyong As Boolean = False
     Const beiyongurl As String = "http://backup-server.example"
@@ -86,7 +86,7 @@ Module var
     End Sub
 
     ''' <summary>The child windows of hParent, each with its text and class name.</summary>
-    Public Function GetAllChirdWin(ByVal hParent As IntPtr) As List(Of iexpr.WindowInfo)
+    Public Function GetAllChildWin(ByVal hParent As IntPtr) As List(Of iexpr.WindowInfo)
         Dim wins As New List(Of iexpr.WindowInfo)
         EnumChildWindows(hParent, Function(hWnd, lParam)
                                       Dim win As iexpr.WindowInfo

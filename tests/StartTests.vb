@@ -7,7 +7,7 @@ Public Class StartTests
                    Assert.Equal("会员类型：10", panel.Label2.Text)
                    Assert.Equal("帐户余额：120 元", panel.Label3.Text)
                    Assert.Equal(10, mytype)
-                   Assert.Equal(Date.Today.ToString("yyyy-MM-dd"), severdate)
+                   Assert.Equal(Date.Today.ToString("yyyy-MM-dd"), serverdate)
                    Assert.Same(Ui.Forms.index, panel.MdiParent)
                    Dim notice = Ui.Forms.frmad
                    Assert.Equal(panel.Top + panel.Height, notice.Top)
