@@ -120,27 +120,27 @@ Friend Class ListDataBase
     ''' Reverses escape(): "%uXXXX" and "%XX" each become one character, any other "%" is copied as
     ''' is. Example: "%u0041%42" gives "AB".
     ''' </summary>
-    Public Function vbsUnEscape(ByVal str_Renamed)
+    Public Function vbsUnEscape(ByVal str)
         Dim tmp As String
         Dim i, Code
         vbsUnEscape = ""
-        For i = 1 To Len(str_Renamed)
-            Code = Mid(str_Renamed, i, 1)
+        For i = 1 To Len(str)
+            Code = Mid(str, i, 1)
             Select Case Code
                 Case "%"
                     ' i <= Len - 5 makes sure four characters follow "%u".
-                    If Mid(str_Renamed, i, 2) = "%u" And i <= Len(str_Renamed) - 5 Then
-                        If IsNumeric("&H" & Mid(str_Renamed, i + 2, 4)) Then
-                            tmp = ChrW(CShort("&H" & Mid(str_Renamed, i + 2, 4)))
+                    If Mid(str, i, 2) = "%u" And i <= Len(str) - 5 Then
+                        If IsNumeric("&H" & Mid(str, i + 2, 4)) Then
+                            tmp = ChrW(CShort("&H" & Mid(str, i + 2, 4)))
                             vbsUnEscape = vbsUnEscape & tmp
                             ' Adding 5 plus the loop's own step skips all six characters of
                             ' "%uXXXX".
                             i = i + 5
                             Exit Select
                         End If
-                    ElseIf Code = "%" And i <= Len(str_Renamed) - 2 Then
-                        If IsNumeric("&H" & Mid(str_Renamed, i + 1, 2)) Then
-                            tmp = ChrW(CShort("&H" & Mid(str_Renamed, i + 1, 2)))
+                    ElseIf Code = "%" And i <= Len(str) - 2 Then
+                        If IsNumeric("&H" & Mid(str, i + 1, 2)) Then
+                            tmp = ChrW(CShort("&H" & Mid(str, i + 1, 2)))
                             vbsUnEscape = vbsUnEscape & tmp
                             i = i + 2
                             Exit Select
@@ -166,9 +166,9 @@ Friend Class ListDataBase
         Dim Tmp, a, b, c, d, e, temp, t1, t2
         Dim t, index, h, m, k
         urlcode = Replace(urlcode, "+", " ")
-        dim iinut
-        iinut=0
-        Dim lastChar: lastChar = -1
+        dim skipOnce
+        skipOnce=0
+        Dim mode: mode = -1
         d = Len(urlcode)
         c = InStr(urlcode, "%")
         e = InStrRev(urlcode, "%")
@@ -188,10 +188,10 @@ Friend Class ListDataBase
                         a = a & ChrW(Tmp)
                     ElseIf Tmp > 127 Then
                         i = i + 2
-                        ' The mode is settled only while lastChar is negative: t = 1 is valid
+                        ' The mode is settled only while it is negative: t = 1 is valid
                         ' UTF-8 of three or more bytes, 0 is not UTF-8, -2 is a two-byte sequence
                         ' valid either way.
-                        If lastChar < 0 Then
+                        If mode < 0 Then
                             t = 1
                             index = -1
                             h = Tmp
@@ -213,18 +213,18 @@ Friend Class ListDataBase
                                 t = 0
                             End If
                             If t = 1 And index = 0 Then t = -2
-                            If t > -1 And lastChar = -2 Then
+                            If t > -1 And mode = -2 Then
                                 ' After an ambiguous start, a decisive sequence restarts at the
                                 ' first "%" with a cleared result; Next brings i back to c, and
-                                ' iinut skips decoding this byte once.
+                                ' skipOnce skips decoding this byte once.
                                 i = c - 1
                                 a = ""
-                                iinut = 1
+                                skipOnce = 1
                             End If
-                            lastChar = t
+                            mode = t
                         End If
-                        If iinut = 0 Then
-                            If lastChar = 1 Then
+                        If skipOnce = 0 Then
+                            If mode = 1 Then
                                 h = Tmp
                                 k = 0
                                 index = -1
@@ -274,7 +274,7 @@ Friend Class ListDataBase
                                 a = a & Chr(k)
                             End If
                         Else
-                            iinut = 0
+                            skipOnce = 0
                         End If
                     Else
                         a = a & temp
