@@ -35,7 +35,6 @@ Friend Class ListDataBase
         Me.Close()
     End Sub
     Private Sub ListView1_ColumnClick(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.ColumnClickEventArgs) Handles ListView1.ColumnClick
-            Dim item As System.Windows.Forms.ColumnHeader = ListView1.Columns(eventArgs.Column)
             ListView1.Sort()
             If ListView1.Sorting = System.Windows.Forms.SortOrder.Ascending Then
                 ListView1.Sorting = System.Windows.Forms.SortOrder.Descending
@@ -300,8 +299,6 @@ Friend Class ListDataBase
     Private Sub LoadDataBase()
         On Error Resume Next
         Dim tit As String
-        Dim liTme As System.Windows.Forms.ListViewItem
-        Dim myi As Short
         With ListView1
             .View = System.Windows.Forms.View.List
             .BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
@@ -341,10 +338,10 @@ Friend Class ListDataBase
         For n = 0 To buttonnumber
             ' The key argument becomes the item's Name (Ename), read by ListView1_Click; the shown
             ' Text is Cname.
-            liTme = ListView1.Items.Add(NewaEname(n), NewaCname(n), 1)
+            ListView1.Items.Add(NewaEname(n), NewaCname(n), 1)
             ' Later rules override earlier ones: a name holding both "高级" and "AD" ends up red.
             If InStr(NewaCname(n), "高级") > 0 Then
-                ListView1.Items.Item(n).ForeColor = System.Drawing.Color.FromArgb(CType(CType(0, Byte), Integer), CType(CType(128, Byte), Integer), CType(CType(0, Byte), Integer))
+                ListView1.Items.Item(n).ForeColor = System.Drawing.Color.Green
             End If
             If InStr(NewaCname(n), "AD") > 0 Then
                 ListView1.Items.Item(n).ForeColor = System.Drawing.Color.Red
@@ -528,36 +525,34 @@ M:      FileOpen(1, filename, OpenMode.Output)
     End Sub
 
     Private Sub Button3_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Button3.Click
-        Dim aa As Object
         Dim myi As Integer
         Dim s As Short
-        Dim text2 As Object
-        Dim bbcc As Object
+        Dim searchText As Object
+        Dim itemText As Object
         On Error GoTo L
         If TextBox1.Text = "" Then Exit Sub
         ' First pass undoes the last search: each item back to regular black, then the load-time
         ' colour rules in the same order.
         For s = 0 To ListView1.Items.Count - 1
-            aa = s
-            ListView1.Items.Item(aa).Font = Microsoft.VisualBasic.Compatibility.VB6.FontChangeBold(ListView1.Items.Item(aa).Font, False)
-            ListView1.Items.Item(aa).ForeColor = System.Drawing.Color.Black
+            ListView1.Items.Item(s).Font = Microsoft.VisualBasic.Compatibility.VB6.FontChangeBold(ListView1.Items.Item(s).Font, False)
+            ListView1.Items.Item(s).ForeColor = System.Drawing.Color.Black
             ' ListViewItem.ToString includes the item text, so InStr finds names in it.
-            If InStr(ListView1.Items.Item(aa).ToString, "高级") > 0 Then
-                ListView1.Items.Item(aa).ForeColor = System.Drawing.Color.FromArgb(CType(CType(0, Byte), Integer), CType(CType(128, Byte), Integer), CType(CType(0, Byte), Integer))
+            If InStr(ListView1.Items.Item(s).ToString, "高级") > 0 Then
+                ListView1.Items.Item(s).ForeColor = System.Drawing.Color.Green
             End If
-            If InStr(ListView1.Items.Item(aa).ToString, "AD") > 0 Then
-                ListView1.Items.Item(aa).ForeColor = System.Drawing.Color.Red
+            If InStr(ListView1.Items.Item(s).ToString, "AD") > 0 Then
+                ListView1.Items.Item(s).ForeColor = System.Drawing.Color.Red
             End If
-            If InStr(NewaCname(aa), "荐!") > 0 Then
-                ListView1.Items.Item(aa).ForeColor = System.Drawing.Color.Red
+            If InStr(NewaCname(s), "荐!") > 0 Then
+                ListView1.Items.Item(s).ForeColor = System.Drawing.Color.Red
             End If
 
         Next s
         myi = 0
-        text2 = CStr(LCase(TextBox1.Text)) '读取要查找的文字
+        searchText = LCase(TextBox1.Text) '读取要查找的文字
         For s = 0 To ListView1.Items.Count - 1
-            bbcc = LCase(ListView1.Items.Item(s).Text)
-            If InStr(bbcc, text2) > 0 Then
+            itemText = LCase(ListView1.Items.Item(s).Text)
+            If InStr(itemText, searchText) > 0 Then
                 myi = 1
                 ListView1.Items.Item(s).Font = Microsoft.VisualBasic.Compatibility.VB6.FontChangeBold(ListView1.Items.Item(s).Font, True)
                 ListView1.Items.Item(s).ForeColor = System.Drawing.Color.Blue
@@ -579,14 +574,12 @@ L:
         ' Every focus entry clears the box, including text typed earlier.
         TextBox1.Text = ""
         TextBox1.ForeColor = System.Drawing.Color.Black
-        Exit Sub
     End Sub
 
     Private Sub Textbox1_Leave(sender As Object, e As EventArgs) Handles TextBox1.Leave
         If TextBox1.Text = "" Then
             TextBox1.Text = "输入您要找的入口名，例如pubmed"
-            ' OLE &HC0C0C0 is RGB(192, 192, 192).
-            TextBox1.ForeColor = System.Drawing.ColorTranslator.FromOle(&HC0C0C0)
+            TextBox1.ForeColor = System.Drawing.Color.Silver
         End If
     End Sub
 

@@ -82,7 +82,6 @@ Public Class MyUser
             DataGridView1.Columns.Add("注册时间", "注册时间")
             DataGridView1.Columns.Add("等级", "等级")
             DataGridView1.Columns.Add("到期时间", "到期时间")
-            Dim R1 As New Random(Guid.NewGuid().GetHashCode())
             For r = 0 To u0.Count - 1
                 DataGridView1.Rows.Add(u0(r).ToString, u1(r).ToString, u2(r).ToString, u3(r).ToString)
             Next

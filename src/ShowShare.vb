@@ -101,7 +101,6 @@ Public Class ShowShare
         DataGridView1.Columns.Add("收入/提取", "收入/提取")
         DataGridView1.Columns.Add("金额", "金额")
 
-        Dim ir As New Random(Guid.NewGuid.GetHashCode)
         Dim n As Integer
         For n = 0 To pid.Count - 1
             DataGridView1.Rows.Add(pid(n).ToString, dvMDate(n).ToString, kind(n).ToString, appStr(n).ToString)
@@ -120,7 +119,7 @@ Public Class ShowShare
         Dim md As New md
         Dim theUrl As String
         theUrl = URL() + "?action=getmain2&myid=" + theid + "&c=" + cne.cpuid + "&mc="
-        theUrl = theUrl & md.mdCode("getmain" + theid.ToString) & "&" & Timer()
+        theUrl = theUrl & md.mdCode("getmain" + theid) & "&" & Timer()
 
         Dim retXML = md.GetHttpInfo(theUrl)
         retXML = guolvad(retXML)
@@ -193,7 +192,7 @@ Public Class ShowShare
         End If
         Dim theUrl As String
         theUrl = URL() + "?action=getcash&myid=" + theid + "&c=" + cne.cpuid + "&getcashnum=" + txtGetCash.Text.Trim() + "&mc="
-        theUrl = theUrl & md.mdCode("getmain" + theid.ToString) & "&" & Timer()
+        theUrl = theUrl & md.mdCode("getmain" + theid) & "&" & Timer()
 
         Dim retXML = md.GetHttpInfo(theUrl)
         retXML = guolvad(retXML)

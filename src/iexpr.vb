@@ -137,7 +137,7 @@ Partial Public Class iexpr
     ''' cannot change what an earlier caller holds.
     ''' </summary>
     Public Function GetAllWinNew() As List(Of WindowInfo)
-        Dim tmpget As New List(Of WindowInfo)
+        Dim tmpget As List(Of WindowInfo)
         gWindowsNew = New List(Of WindowInfo)
         EnumWindows(AddressOf InternalEnumWindowsNew, 0)
         tmpget = gWindowsNew
@@ -219,13 +219,7 @@ Partial Public Class iexpr
         mouse_event(MouseEventFlag.LeftDown, 566, 366, 0UI, UIntPtr.Zero)
         mouse_event(MouseEventFlag.LeftUp, 566, 366, 0UI, UIntPtr.Zero)
         Dim hWnd As IntPtr = IntPtr.Zero
-        Dim win As New List(Of WindowInfo)
-        Dim tmp As New WindowInfo
-        tmp.szClassName = "google" : tmp.szWindowName = "edge"
-        tmp.hWnd = webView.Handle
-        Dim tmpdd As New List(Of WindowInfo)
-        tmpdd = GetAllChildWin(webView.Handle)
-        win = tmpdd
+        Dim win As List(Of WindowInfo) = GetAllChildWin(webView.Handle)
 
 
         ' The log shows the count, then each handle before and after its Tabs, so a stall can be

@@ -1,5 +1,4 @@
 Public Class ResourceListTests
-    Private Shared ReadOnly Green As Color = Color.FromArgb(0, 128, 0)
 
     ''' <summary>The program's start, then the panel's 资源列表 button.</summary>
     Private Shared Function OpenList(Optional ByVal id As String = "1001", Optional ByVal pwd As String = "abc123") As ListDataBase
@@ -18,7 +17,7 @@ Public Class ResourceListTests
         Assert.Equal({"中国知网 高级", "PubMed", "Elsevier AD", "Wiley 荐!", "Web of Science", "本站导航"}, Names(list))
         Ui.Run(Sub()
                    Assert.Equal("2", list.ListView1.Items(1).Name)
-                   Assert.Equal(Green, list.ListView1.Items(0).ForeColor)
+                   Assert.Equal(Color.Green, list.ListView1.Items(0).ForeColor)
                    Assert.Equal(Color.Red, list.ListView1.Items(2).ForeColor)
                    Assert.Equal(Color.Red, list.ListView1.Items(3).ForeColor)
                    Assert.True(list.Command1.Visible)
@@ -66,7 +65,7 @@ Public Class ResourceListTests
                                                 End Sub))
         Ui.Run(Sub()
                    Assert.False(list.ListView1.Items(1).Font.Bold)
-                   Assert.Equal(Green, list.ListView1.Items(0).ForeColor)
+                   Assert.Equal(Color.Green, list.ListView1.Items(0).ForeColor)
                    Assert.Equal(Color.Red, list.ListView1.Items(3).ForeColor)
                End Sub)
     End Sub
